@@ -1,0 +1,122 @@
+Imports System.Collections.Concurrent
+Imports System.Security.Principal
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Drives Harp as its application framework joins it: the default instance of Form1, its modal
+' dialogs answered in turn, all on one thread of its own with a message loop, as the program has.
+Module Driver
+    ' One answer to a modal dialog: the form's Name (or type name, for a MsgBox), the text for its
+    ' first text box, the state of its check box, and the text of the button to click.
+    Class Answer
+        Public Form As String
+        Public Text As String
+        Public Tick As Boolean
+        Public Button As String
+    End Class
+
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private ReadOnly pending As New Queue(Of Answer)
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private WithEvents ticker As System.Windows.Forms.Timer
+
+    Sub New()
+        AppDomain.CurrentDomain.SetPrincipalPolicy(PrincipalPolicy.WindowsPrincipal)
+        Dim ui As New Thread(Sub()
+                                 ticker = New System.Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
+                                 For Each a In work.GetConsumingEnumerable()
+                                     a()
+                                 Next
+                             End Sub)
+        ui.IsBackground = True
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+    End Sub
+
+    ' Runs a test's body on the program's thread, with a folder of its own for the list file.
+    Sub OnUi(body As Action(Of String))
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "harp-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        SaveSetting("Harp Password", "User Info", "PasswordPath", folder)
+        work.Add(Sub()
+                     Try
+                         pending.Clear()
+                         body(folder)
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        done.Wait()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Function Ans(form As String, button As String, Optional text As String = Nothing, Optional tick As Boolean = False) As Answer
+        Return New Answer With {.Form = form, .Button = button, .Text = text, .Tick = tick}
+    End Function
+
+    ' KeyForm is shown at every start while no valid key code is stored: the trial goes on.
+    Function StartAnswers(login As Answer) As Answer()
+        Return {Ans("KeyForm", "Cancel"), login}
+    End Function
+
+    ' Starts the program with the given answers to its dialogs and returns the main window.
+    Function Start(ParamArray answers As Answer()) As Harp.Form1
+        Dim f As Harp.Form1 = Harp.My.MyProject.Forms.Form1
+        Act(Sub() f.Show(), answers)
+        Return f
+    End Function
+
+    ' Does what a user does, answering the dialogs it brings, and checks that each was shown.
+    Sub Act(action As Action, ParamArray answers As Answer())
+        For Each a In answers
+            pending.Enqueue(a)
+        Next
+        action()
+        Application.DoEvents()
+        Assert.Empty(pending)
+    End Sub
+
+    Function Entries(f As Harp.Form1) As String()
+        Return f.ComboBoxInstitution.Items.Cast(Of String)().ToArray()
+    End Function
+
+    Private Sub ticker_Tick(sender As Object, e As EventArgs) Handles ticker.Tick
+        If pending.Count = 0 Then Return
+        Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not answered.Contains(x))
+        If top Is Nothing Then Return
+        Dim a As Answer = pending.Peek()
+        If a.Form <> top.Name AndAlso a.Form <> top.GetType().Name Then Return
+        pending.Dequeue()
+        ' Mono keeps a dialog's DialogResult when it is shown again: an answered dialog waits to be hidden.
+        answered.Add(top)
+        AddHandler top.VisibleChanged, AddressOf Hidden
+        Dim controls As List(Of Control) = AllControls(top)
+        Dim box As TextBox = controls.OfType(Of TextBox)().FirstOrDefault()
+        If a.Text IsNot Nothing Then box.Text = a.Text
+        For Each c In controls.OfType(Of CheckBox)()
+            c.Checked = a.Tick
+        Next
+        controls.OfType(Of Button)().First(Function(b) b.Text = a.Button).PerformClick()
+    End Sub
+
+    Private Sub Hidden(sender As Object, e As EventArgs)
+        Dim f As Form = sender
+        If f.Visible Then Return
+        answered.Remove(f)
+        RemoveHandler f.VisibleChanged, AddressOf Hidden
+    End Sub
+
+    Private Function AllControls(parent As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each c As Control In parent.Controls
+            all.Add(c)
+            all.AddRange(AllControls(c))
+        Next
+        Return all
+    End Function
+End Module
