@@ -139,6 +139,7 @@ Public Class Form1
             If currentPass < 0 Or currentPass > nPass - 1 Then
                 currentPass = 0
             End If
+            If nPass = 0 Then currentPass = -1
             hidePassword = Boolean.Parse(a)
             Dim i As Integer
             For i = 0 To nPass - 1 Step 1

@@ -8,9 +8,10 @@ Public Class LoginForm2
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Form1 opens no list with a shorter master password.
+        ' Form1 opens no list with a shorter master password. The dialog says so itself: under Mono
+        ' a MsgBox shown from a dialog that is never disposed can crash the program at its exit.
         If TextBoxPassword.Text.Length < Form1.minHarpPasswordLength Then
-            MsgBox("The master password needs at least " & Form1.minHarpPasswordLength & " characters.", MsgBoxStyle.Exclamation)
+            Label1.Text = "It needs at least " & Form1.minHarpPasswordLength & " characters:"
             Return
         End If
         Form1.harpPassword = TextBoxPassword.Text
