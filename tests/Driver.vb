@@ -8,11 +8,12 @@ Imports System.Threading
 ' dialogs answered in turn, all on one thread of its own with a message loop, as the program has.
 Module Driver
     ' One answer to a modal dialog: the form's Name (or type name, for a MsgBox), the text for its
-    ' first text box, the state of its check box, and the text of the button to click.
+    ' first text box and the state of its check boxes, or a setup of its own, and the button to click.
     Class Answer
         Public Form As String
         Public Text As String
         Public Tick As Boolean
+        Public Setup As Action(Of Form)
         Public Button As String
     End Class
 
@@ -55,14 +56,32 @@ Module Driver
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
-    Function Ans(form As String, button As String, Optional text As String = Nothing, Optional tick As Boolean = False) As Answer
-        Return New Answer With {.Form = form, .Button = button, .Text = text, .Tick = tick}
+    Function Ans(form As String, button As String, Optional text As String = Nothing, Optional tick As Boolean = False, Optional setup As Action(Of Form) = Nothing) As Answer
+        Return New Answer With {.Form = form, .Button = button, .Text = text, .Tick = tick, .Setup = setup}
     End Function
 
     ' KeyForm is shown at every start while no valid key code is stored: the trial goes on.
     Function StartAnswers(login As Answer) As Answer()
         Return {Ans("KeyForm", "Cancel"), login}
     End Function
+
+    Function NewList(password As String) As Harp.Form1
+        Return Start(StartAnswers(Ans("LoginForm2", "OK", password)))
+    End Function
+
+    Function Open(password As String) As Harp.Form1
+        Return Start(StartAnswers(Ans("LoginForm1", "OK", password)))
+    End Function
+
+    ' Lets the program run until the condition holds.
+    Sub RunUntil(condition As Func(Of Boolean))
+        Dim limit As Date = Now.AddSeconds(20)
+        Do Until condition() OrElse Now > limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.True(condition())
+    End Sub
 
     ' Starts the program with the given answers to its dialogs and returns the main window.
     Function Start(ParamArray answers As Answer()) As Harp.Form1
@@ -92,21 +111,28 @@ Module Driver
         Dim a As Answer = pending.Peek()
         If a.Form <> top.Name AndAlso a.Form <> top.GetType().Name Then Return
         pending.Dequeue()
-        ' Mono keeps a dialog's DialogResult when it is shown again: an answered dialog waits to be hidden.
-        answered.Add(top)
-        AddHandler top.VisibleChanged, AddressOf Hidden
         Dim controls As List(Of Control) = AllControls(top)
-        Dim box As TextBox = controls.OfType(Of TextBox)().FirstOrDefault()
-        If a.Text IsNot Nothing Then box.Text = a.Text
-        For Each c In controls.OfType(Of CheckBox)()
-            c.Checked = a.Tick
-        Next
+        If a.Setup IsNot Nothing Then
+            a.Setup(top)
+        Else
+            If a.Text IsNot Nothing Then controls.OfType(Of TextBox)().First().Text = a.Text
+            For Each c In controls.OfType(Of CheckBox)()
+                c.Checked = a.Tick
+            Next
+        End If
+        ' Mono keeps a dialog's DialogResult when it is shown again: it is cleared here, so that a dialog
+        ' that closes is known by it, and waits to be hidden or shown again before it is answered again.
+        top.DialogResult = DialogResult.None
         controls.OfType(Of Button)().First(Function(b) b.Text = a.Button).PerformClick()
+        If top.DialogResult <> DialogResult.None Then
+            answered.Add(top)
+            AddHandler top.VisibleChanged, AddressOf Hidden
+        End If
     End Sub
 
+    ' Mono tells that a dialog was hidden, or only that it is shown again.
     Private Sub Hidden(sender As Object, e As EventArgs)
         Dim f As Form = sender
-        If f.Visible Then Return
         answered.Remove(f)
         RemoveHandler f.VisibleChanged, AddressOf Hidden
     End Sub
