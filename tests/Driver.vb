@@ -49,6 +49,10 @@ Module Driver
                      Catch ex As Exception
                          failure = ex
                      Finally
+                         ' A test that failed half-way leaves no window behind for the next one.
+                         For Each leftOpen As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                             leftOpen.Dispose()
+                         Next
                          done.Set()
                      End Try
                  End Sub)
