@@ -64,17 +64,21 @@ Module Driver
         Return New Answer With {.Form = form, .Button = button, .Text = text, .Tick = tick, .Setup = setup}
     End Function
 
-    ' KeyForm is shown at every start while no valid key code is stored: the trial goes on.
-    Function StartAnswers(login As Answer) As Answer()
-        Return {Ans("KeyForm", "Cancel"), login}
+    ' The three sample entries of a first start.
+    Public ReadOnly Samples As String() = {"Nile Books", "Clams Casino", "Left Bank"}
+
+    ' KeyForm is shown at every start while no valid key code is stored: Cancel, and the trial goes
+    ' on to the login's dialogs, answered in turn.
+    Function StartInTrial(ParamArray logins As Answer()) As Harp.Form1
+        Return Start({Ans("KeyForm", "Cancel")}.Concat(logins).ToArray())
     End Function
 
     Function NewList(password As String) As Harp.Form1
-        Return Start(StartAnswers(Ans("LoginForm2", "OK", password)))
+        Return StartInTrial(Ans("LoginForm2", "OK", password))
     End Function
 
     Function Open(password As String) As Harp.Form1
-        Return Start(StartAnswers(Ans("LoginForm1", "OK", password)))
+        Return StartInTrial(Ans("LoginForm1", "OK", password))
     End Function
 
     ' Lets the program run until the condition holds.

@@ -1,7 +1,6 @@
 Imports System.Reflection
 
 Public Class EntryTests
-    Private ReadOnly samples As String() = {"Nile Books", "Clams Casino", "Left Bank"}
     Private ReadOnly nile As String() = {"www.nilebooks.com", "myfirstname", "mybirthday", "Lower Nile.  Hire Amazon."}
 
     Private Function Fields(f As Harp.Form1) As String()
@@ -37,7 +36,7 @@ Public Class EntryTests
                  f.ButtonSave.PerformClick()
                  f.Close()
                  f = Open("secret1")
-                 Assert.Equal(samples.Concat({"Harbour Bank"}), Entries(f))
+                 Assert.Equal(Samples.Concat({"Harbour Bank"}), Entries(f))
                  f.ComboBoxInstitution.SelectedIndex = 3
                  Assert.Equal({"www.harbourbank.com", "me", "anchor42", "savings"}, Fields(f))
                  f.Close()
@@ -69,7 +68,7 @@ Public Class EntryTests
                  Dim f = NewList("secret1")
                  f.ComboBoxInstitution.SelectedIndex = 1
                  Act(Sub() f.ButtonDelete.PerformClick(), Ans("MessageBoxForm", "No"))
-                 Assert.Equal(samples, Entries(f))
+                 Assert.Equal(Samples, Entries(f))
                  Act(Sub() f.ButtonDelete.PerformClick(), Ans("MessageBoxForm", "Yes"))
                  Assert.Equal({"Nile Books", "Left Bank"}, Entries(f))
                  Assert.Equal("www.leftbank.com", f.TextBoxWebSite.Text)
@@ -82,7 +81,7 @@ Public Class EntryTests
         OnUi(Sub(folder)
                  Dim f = NewList("secret1")
                  Act(Sub() f.ButtonSort.PerformClick(), Ans("MessageBoxForm", "No"))
-                 Assert.Equal(samples, Entries(f))
+                 Assert.Equal(Samples, Entries(f))
                  Act(Sub() f.ButtonSort.PerformClick(), Ans("MessageBoxForm", "Yes"))
                  Assert.Equal({"Clams Casino", "Left Bank", "Nile Books"}, Entries(f))
                  Assert.Equal("www.clamscasino.com", f.TextBoxWebSite.Text)
@@ -219,8 +218,8 @@ Public Class EntryTests
                  nPass.SetValue(f, Harp.Form1.maxPass)
                  Act(Sub() f.ButtonNew.PerformClick(), Ans("MessageBoxForm", "OK"))
                  Assert.Equal(Harp.Form1.maxPass, nPass.GetValue(f))
-                 Assert.Equal(samples, Entries(f))
-                 nPass.SetValue(f, samples.Length)
+                 Assert.Equal(Samples, Entries(f))
+                 nPass.SetValue(f, Samples.Length)
                  f.Close()
              End Sub)
     End Sub

@@ -1,20 +1,18 @@
 Imports System.Text
 
 Public Class StartTests
-    Private ReadOnly samples As String() = {"Nile Books", "Clams Casino", "Left Bank"}
-
     <Fact>
     Sub FirstStartGivesTheSamplesAndTheNextStartReadsThemBack()
         OnUi(Sub(folder)
                  Dim f = NewList("secret1")
-                 Assert.Equal(samples, Entries(f))
+                 Assert.Equal(Samples, Entries(f))
                  f.Close()
                  Dim list As Byte() = File.ReadAllBytes(Path.Combine(folder, "HarpPassSystemQ.hps"))
                  For Each plain In {Encoding.UTF8, Encoding.Unicode}
                      Assert.DoesNotContain("Nile Books", plain.GetString(list))
                  Next
                  f = Open("secret1")
-                 Assert.Equal(samples, Entries(f))
+                 Assert.Equal(Samples, Entries(f))
                  Assert.Equal("www.nilebooks.com", f.TextBoxWebSite.Text)
                  f.Close()
              End Sub)
@@ -24,8 +22,8 @@ Public Class StartTests
     Sub AWrongOrShortPasswordBringsTheLoginBack()
         OnUi(Sub(folder)
                  NewList("secret1").Close()
-                 Dim f = Start(Ans("KeyForm", "Cancel"), Ans("LoginForm1", "OK", "secret2"), Ans("LoginForm1", "OK", "secre"), Ans("LoginForm1", "OK", "secret1"))
-                 Assert.Equal(samples, Entries(f))
+                 Dim f = StartInTrial(Ans("LoginForm1", "OK", "secret2"), Ans("LoginForm1", "OK", "secre"), Ans("LoginForm1", "OK", "secret1"))
+                 Assert.Equal(Samples, Entries(f))
                  f.Close()
              End Sub)
     End Sub
@@ -37,12 +35,12 @@ Public Class StartTests
                  Dim list As String = Path.Combine(folder, "HarpPassSystemQ.hps")
                  Dim good As Byte() = File.ReadAllBytes(list)
                  File.WriteAllText(list, "This is not a list of passwords, only a text file of some length.")
-                 Dim f = Start(Ans("KeyForm", "Cancel"), Ans("LoginForm1", "OK", "secret1"),
+                 Dim f = StartInTrial(Ans("LoginForm1", "OK", "secret1"),
                                Ans("LoginForm1", "OK", setup:=Sub(login)
                                                                   File.WriteAllBytes(list, good)
                                                                   DirectCast(login, Harp.LoginForm1).TextBoxPassword.Text = "secret1"
                                                               End Sub))
-                 Assert.Equal(samples, Entries(f))
+                 Assert.Equal(Samples, Entries(f))
                  f.Close()
              End Sub)
     End Sub
@@ -52,10 +50,10 @@ Public Class StartTests
         OnUi(Sub(folder)
                  NewList("secret1").Close()
                  ' A new password shorter than six characters is refused, and the dialog stays.
-                 Start(Ans("KeyForm", "Cancel"), Ans("LoginForm1", "OK", "secret1", tick:=True),
+                 StartInTrial(Ans("LoginForm1", "OK", "secret1", tick:=True),
                        Ans("LoginForm2", "OK", "short"), Ans("LoginForm2", "OK", "newpass1")).Close()
-                 Dim f = Start(Ans("KeyForm", "Cancel"), Ans("LoginForm1", "OK", "secret1"), Ans("LoginForm1", "OK", "newpass1"))
-                 Assert.Equal(samples, Entries(f))
+                 Dim f = StartInTrial(Ans("LoginForm1", "OK", "secret1"), Ans("LoginForm1", "OK", "newpass1"))
+                 Assert.Equal(Samples, Entries(f))
                  f.Close()
              End Sub)
     End Sub
@@ -79,7 +77,7 @@ Public Class StartTests
     Sub AKeyCodeThatFailsIsNotKeptAndTheTrialGoesOn()
         OnUi(Sub(folder)
                  Dim f = Start(Ans("KeyForm", "OK", "12345678901"), Ans("LoginForm2", "OK", "secret1"))
-                 Assert.Equal(samples, Entries(f))
+                 Assert.Equal(Samples, Entries(f))
                  Assert.False(f.ValidateKeyCode(f.getKeyCode()))
                  Assert.Equal("0", GetSetting("Harp Password", "User Info", "Key Code"))
                  f.Close()
