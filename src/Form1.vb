@@ -328,7 +328,7 @@ Public Class Form1
     End Sub
 
     Private Sub ComboBoxInstitution_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxInstitution.DropDown
-        If editMode = True And changed = True Then
+        If editMode = True And changed = True And currentPass >= 0 Then
             Dim ans As Integer = MsgBox("Save changes to " & institution(currentPass) & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Warning")
             If ans = MsgBoxResult.Yes Then
                 save()
@@ -385,6 +385,7 @@ Public Class Form1
 
     Private Sub ButtonDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
         resetTimerTimeout()
+        If currentPass < 0 Then Return
         isOkayToSave = False
         Dim ans As Integer = MsgBox("Delete " & institution(currentPass) & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Warning")
         If ans = MsgBoxResult.Yes Then
@@ -549,6 +550,10 @@ Public Class Form1
             ' Write the transformed bytes to the output stream.
             crypto_stream.Write(buffer, 0, bytes_read)
         Loop
+        ' Only the encryptor is flushed: a list saved without its final padded block must still read.
+        If encrypt Then crypto_stream.FlushFinalBlock()
+        crypto_transform.Dispose()
+        crypto_service.Dispose()
     End Sub
 
 
@@ -936,7 +941,7 @@ Public Class Form1
 
     Private Sub ButtonUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUndo.Click
         Dim ans As Integer = MsgBox("This will undo all changes made after the edit button was pressed.", MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical, "Warning")
-        If ans = MsgBoxResult.Ok Then
+        If ans = MsgBoxResult.Ok And currentPass >= 0 Then
             TextBoxWebSite.Text = webSite(currentPass)
             TextBoxUserName.Text = userName(currentPass)
             TextBoxPassword.Text = password(currentPass)

@@ -65,6 +65,12 @@ Public Class StartTests
                  For i = 1 To 3
                      Act(Sub() f.ButtonDelete.PerformClick(), Ans("MessageBoxForm", "Yes"))
                  Next
+                 ' With no entry left, Delete, Undo and the drop-down of an edit have none to act on.
+                 Act(Sub() f.ButtonDelete.PerformClick())
+                 Act(Sub() f.ButtonUndo.PerformClick(), Ans("MessageBoxForm", "OK"))
+                 f.ButtonEdit.PerformClick()
+                 f.TextBoxComments.Text = "typed"
+                 f.ComboBoxInstitution.DroppedDown = True
                  f.Close()
                  f = Open("secret1")
                  Assert.Empty(Entries(f))
