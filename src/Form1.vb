@@ -367,7 +367,7 @@ Public Class Form1
             makeEditable(True)
             ComboBoxInstitution.Focus()
         Else
-            Dim ans As Integer = MsgBox("You can't have more than " & Format(maxPass, "") & " entries.", MsgBoxStyle.Critical, "Warning")
+            MsgBox("You can't have more than " & Format(maxPass, "") & " entries.", MsgBoxStyle.Critical, "Warning")
         End If
     End Sub
 
@@ -460,7 +460,8 @@ Public Class Form1
         Dim ans As Integer = MsgBox("Are you sure you want to alphabetize the list?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Warning")
         If ans = MsgBoxResult.Yes And nPass > 1 Then
             Dim i As Integer
-            Dim temp, k As String
+            Dim temp As String
+            Dim k As Integer
             For i = 0 To nPass - 2
                 temp = institution(i)
                 k = i
@@ -924,7 +925,7 @@ Public Class Form1
 
     Private Sub TextBoxPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxPassword.TextChanged
         ButtonSave.Enabled = True
-        ButtonUndo.Enabled = True And TextBoxPassword.ReadOnly = False
+        ButtonUndo.Enabled = Not TextBoxPassword.ReadOnly
         changed = True
     End Sub
 
