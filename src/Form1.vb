@@ -63,20 +63,19 @@ Public Class Form1
         isOkayToSave = False
         If changes = True Then
             hidePassword = CheckBoxHide.Checked
-            Dim outstring As String = blurb & delimiter & nPass.ToString & delimiter & currentPass.ToString & delimiter & hidePassword.ToString
-            Dim temp As String = outstring & delimiter
+            Dim outString As String = blurb & delimiter & nPass.ToString & delimiter & currentPass.ToString & delimiter & hidePassword.ToString & delimiter
             Dim i As Integer
             For i = 0 To nPass - 1 Step 1
-                temp &= institution(i) & delimiter
-                temp &= webSite(i) & delimiter
-                temp &= userName(i) & delimiter
-                temp &= password(i) & delimiter
-                temp &= comments(i) & delimiter
+                outString &= institution(i) & delimiter
+                outString &= webSite(i) & delimiter
+                outString &= userName(i) & delimiter
+                outString &= password(i) & delimiter
+                outString &= comments(i) & delimiter
             Next
-            temp &= "abcdefghijklmnopqrstuvwxyz"
+            outString &= "abcdefghijklmnopqrstuvwxyz"
             Dim out_stream As New System.IO.MemoryStream
             Dim writer As New StreamWriter(out_stream)
-            writer.Write(temp)
+            writer.Write(outString)
             writer.Flush()
 
             out_stream.Seek(0, SeekOrigin.Begin)
@@ -96,16 +95,16 @@ Public Class Form1
             LoginForm1.ShowDialog()
             If harpPassword.Length < minHarpPasswordLength Then Return
 
-            Dim a As String
-            Dim temp1 As String
-            Dim temp2 As String
-            Dim n As New MemoryStream
+            Dim field As String
+            Dim nPassField As String
+            Dim currentPassField As String
+            Dim in_stream As New MemoryStream
 
             Dim in_file_stream As New FileStream(PasswordList, FileMode.Open, FileAccess.Read)
-            CryptStream(harpPassword, in_file_stream, n, False)
+            CryptStream(harpPassword, in_file_stream, in_stream, False)
             Dim inString As String = ""
-            Dim reader As New StreamReader(n)
-            n.Seek(0, SeekOrigin.Begin)
+            Dim reader As New StreamReader(in_stream)
+            in_stream.Seek(0, SeekOrigin.Begin)
             inString = reader.ReadToEnd
             in_file_stream.Close()
             reader.Close()
@@ -116,31 +115,31 @@ Public Class Form1
             If location = 0 Then
                 Exit Sub
             End If
-            a = Mid(inString, index, location - index)
-            If blurb <> a Then
+            field = Mid(inString, index, location - index)
+            If blurb <> field Then
                 Exit Sub
             End If
             index = location + delimiterLength
             location = InStr(index, inString, delimiter)
-            temp1 = Mid(inString, index, location - index)
+            nPassField = Mid(inString, index, location - index)
             index = location + delimiterLength
             location = InStr(index, inString, delimiter)
-            temp2 = Mid(inString, index, location - index)
+            currentPassField = Mid(inString, index, location - index)
             index = location + delimiterLength
             location = InStr(index, inString, delimiter)
-            a = Mid(inString, index, location - index)
-            nPass = Integer.Parse(temp1)
+            field = Mid(inString, index, location - index)
+            nPass = Integer.Parse(nPassField)
             If nPass > maxPass Or nPass < 0 Then
                 nPass = -3
                 Exit Sub
             End If
 
-            currentPass = Integer.Parse(temp2)
+            currentPass = Integer.Parse(currentPassField)
             If currentPass < 0 Or currentPass > nPass - 1 Then
                 currentPass = 0
             End If
             If nPass = 0 Then currentPass = -1
-            hidePassword = Boolean.Parse(a)
+            hidePassword = Boolean.Parse(field)
             Dim i As Integer
             For i = 0 To nPass - 1 Step 1
                 index = location + delimiterLength
