@@ -431,17 +431,17 @@ Public Class Form1
         resetTimerTimeout()
         'Control+click on the Help button shows version, key code, and computer ID.
         'Clicking the Help button without Control held down opens the user's manual on the website.
-        Dim Ctp As String
+        Dim info As String
         Dim nL As String = vbCrLf
 
 
         If My.Computer.Keyboard.CtrlKeyDown Then
-            Ctp = My.Application.Info.Title & nL
-            Ctp &= My.Application.Info.Copyright & nL
-            Ctp &= "Version " & My.Application.Info.Version.ToString & nL
-            Ctp &= "Key Code: " & getKeyCode.ToString & nL
-            Ctp &= "CID: " & getID().ToString()
-            MsgBox(Ctp)
+            info = My.Application.Info.Title & nL
+            info &= My.Application.Info.Copyright & nL
+            info &= "Version " & My.Application.Info.Version.ToString & nL
+            info &= "Key Code: " & getKeyCode.ToString & nL
+            info &= "CID: " & getID().ToString()
+            MsgBox(info)
         Else
             System.Diagnostics.Process.Start("http://www.vaultkeep.example/help.html")
         End If
@@ -581,10 +581,10 @@ Public Class Form1
     Private Sub makeBackups()
         If File.Exists(PasswordList) Then
             If File.Exists(PasswordListBack1) Then
-                Dim d1 As DateTime = File.GetLastWriteTime(PasswordList)
-                Dim d0 As DateTime = File.GetLastWriteTime(PasswordListBack1)
-                Dim d01 As DateTime = d0.AddDays(1)
-                If d1.CompareTo(d01) > 0 Then
+                Dim listWritten As DateTime = File.GetLastWriteTime(PasswordList)
+                Dim backupWritten As DateTime = File.GetLastWriteTime(PasswordListBack1)
+                Dim backupDue As DateTime = backupWritten.AddDays(1)
+                If listWritten.CompareTo(backupDue) > 0 Then
                     File.Copy(PasswordListBack1, PasswordListBack2, True)
                     File.Copy(PasswordList, PasswordListBack1, True)
                 End If
@@ -592,10 +592,10 @@ Public Class Form1
                 File.Copy(PasswordList, PasswordListBack1, True)
             End If
             If File.Exists(PasswordListBack3) Then
-                Dim d1 As DateTime = File.GetLastWriteTime(PasswordList)
-                Dim d0 As DateTime = File.GetLastWriteTime(PasswordListBack3)
-                Dim d01 As DateTime = d0.AddDays(7)
-                If d1.CompareTo(d01) > 0 Then
+                Dim listWritten As DateTime = File.GetLastWriteTime(PasswordList)
+                Dim backupWritten As DateTime = File.GetLastWriteTime(PasswordListBack3)
+                Dim backupDue As DateTime = backupWritten.AddDays(7)
+                If listWritten.CompareTo(backupDue) > 0 Then
                     File.Copy(PasswordListBack3, PasswordListBack4, True)
                     File.Copy(PasswordList, PasswordListBack3, True)
                 End If
@@ -607,11 +607,10 @@ Public Class Form1
     End Sub
 
     Private Sub ButtonOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOpen.Click
-        Dim a As String = TextBoxWebSite.Text
+        Dim webAddress As String = Trim(TextBoxWebSite.Text)
         resetTimerTimeout()
-        Dim b As String = Trim(a)
-        If Len(b) > 7 And (Mid(b, 1, 7) = "http://" Or Mid(b, 1, 4) = "www.") Then
-            System.Diagnostics.Process.Start(b)
+        If Len(webAddress) > 7 And (Mid(webAddress, 1, 7) = "http://" Or Mid(webAddress, 1, 4) = "www.") Then
+            System.Diagnostics.Process.Start(webAddress)
         End If
     End Sub
 
